@@ -73,7 +73,7 @@ Partial Class frmComment
         Me.txtComment.MaxLength = 80
         Me.txtComment.Name = "txtComment"
         Me.txtComment.Size = New System.Drawing.Size(542, 21)
-        Me.txtComment.StyleMode = ZenvaVex.CustomControl.cctTextBox.FormatStyle.Generic
+        Me.txtComment.StyleMode = ZenvaVex.CustomControl.cctTextBox.enmStyleMode.Normal
         Me.txtComment.TabIndex = 3
         Me.txtComment.Value = ""
         Me.txtComment.WhiteList = ""

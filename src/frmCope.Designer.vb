@@ -43,7 +43,7 @@ Partial Class frmCope
         Me.txtCode.MaxLength = 3
         Me.txtCode.Name = "txtCode"
         Me.txtCode.Size = New System.Drawing.Size(29, 21)
-        Me.txtCode.StyleMode = ZenvaVex.CustomControl.cctTextBox.Style.NumericMode
+        Me.txtCode.StyleMode = ZenvaVex.CustomControl.cctTextBox.enmStyleMode.Numeric
         Me.txtCode.TabIndex = 1
         Me.txtCode.Text = "0"
         Me.txtCode.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
@@ -65,7 +65,7 @@ Partial Class frmCope
         Me.txtName.MaxLength = 20
         Me.txtName.Name = "txtName"
         Me.txtName.Size = New System.Drawing.Size(142, 21)
-        Me.txtName.StyleMode = ZenvaVex.CustomControl.cctTextBox.Style.FreeMode
+        Me.txtName.StyleMode = ZenvaVex.CustomControl.cctTextBox.enmStyleMode.Normal
         Me.txtName.TabIndex = 2
         Me.txtName.Value = ""
         Me.txtName.WhiteList = ""
