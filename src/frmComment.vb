@@ -10,6 +10,8 @@ Public Class frmComment
     Private Sub frmComment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' タイトル
         Me.Text = mcst_strProgramName
+        ' Only 登録 ends the dialog with OK, also when this window was shown before.
+        Me.DialogResult = DialogResult.None
 
         ' ディレクトリ表示
         If f_strPath = "/" Then
@@ -78,7 +80,7 @@ Public Class frmComment
         Next
 
         f_strComment = txtComment.Text.Trim()
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     '
@@ -87,7 +89,7 @@ Public Class frmComment
     '返り値    : なし
     '
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        ' Nothing is assigned here, so the caller keeps its previous method and comment.
+        ' Nothing is assigned here, and the dialog ends with Cancel, so the caller writes nothing.
         Me.Close()
     End Sub
 End Class

@@ -299,7 +299,7 @@ Public Class frmEditor
             ' the same fields after ShowDialog.
             f_strCope = ListView1.SelectedItems(0).SubItems(ListView1.Columns.Count - 2).Text
             f_strComment = ListView1.SelectedItems(0).SubItems(ListView1.Columns.Count - 1).Text
-            frmComment.ShowDialog()
+            If frmComment.ShowDialog() <> DialogResult.OK Then Exit Sub
             ' The column before cope holds the permission string. Its first character is "d" for a
             ' directory or "-" for a file, and that character is stored as the object type.
             strKind = Mid(ListView1.SelectedItems(0).SubItems(ListView1.Columns.Count - 3).Text, 1, 1)

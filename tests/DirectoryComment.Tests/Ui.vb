@@ -10,6 +10,8 @@ Public Class Ui
 
     Friend Shared ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "DirectoryCommentTests")
     Friend Shared ReadOnly FtpRoot As String = Path.Combine(Root, "ftp")
+    ''' <summary>The time of the folders under /pub: yesterday, 10:30 (UTC, as the server lists it).</summary>
+    Friend Shared ReadOnly Recent As Date = Date.UtcNow.Date.AddDays(-1).AddHours(10.5)
     Private Shared mobjHost As Control
     Private ReadOnly mobjServer As Process
 
@@ -20,6 +22,9 @@ Public Class Ui
         File.WriteAllText(Path.Combine(FtpRoot, "pub", "readme.txt"), New String("x"c, 1234))
         File.WriteAllText(Path.Combine(FtpRoot, "pub", "docs", "manual.txt"), "m")
         File.SetLastWriteTimeUtc(Path.Combine(FtpRoot, "pub", "readme.txt"), New Date(2020, 1, 2, 0, 0, 0, DateTimeKind.Utc))
+        For Each strFolder As String In {"archive", "docs"}
+            Directory.SetLastWriteTimeUtc(Path.Combine(FtpRoot, "pub", strFolder), Recent)
+        Next
         Environment.CurrentDirectory = Root
         mobjServer = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -u user -P pass -d " & FtpRoot) With {.UseShellExecute = False, .RedirectStandardError = True})
         AddHandler mobjServer.ErrorDataReceived, Sub(s, e) Return
