@@ -76,4 +76,13 @@ Public Class ServerTests
         Assert.Equal("/b", strDeleted)
         Assert.Equal("1|0|/b", Ui.Query("SELECT * FROM M_Directory"))
     End Sub
+    <Fact>
+    Public Sub StoredPasswordsOfUpTo15CharactersComeBackUnchanged()
+        For intLength As Integer = 0 To 15
+            Dim strPassword As String = "Pw0123456789abcdef".Substring(0, intLength)
+            Dim strStored As String = ffnc_strPassword(strPassword, False)
+            Assert.DoesNotContain("=", strStored)
+            Assert.Equal(strPassword, ffnc_strPassword(strStored, True))
+        Next
+    End Sub
 End Class
