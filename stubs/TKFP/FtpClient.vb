@@ -33,11 +33,11 @@ Namespace TKFP.Net
         Private mobjReader As StreamReader
         Private mobjWriter As StreamWriter
 
-        Public Property ConnectionMode As ConnectionModes = ConnectionModes.Passive
-        Public Property ListType As ListType = ListType.DirectoryListCommand
+        Public Property ConnectionMode As ConnectionModes
+        Public Property ListType As ListType
         Public Property ListCacheValidityInterval As Integer
         Public Property FileSystemCacheValidityInterval As Integer
-        Public Property ListDataLoader As TKFP.IO.UnixListDataLoader = New TKFP.IO.UnixListDataLoader
+        Public Property ListDataLoader As TKFP.IO.UnixListDataLoader
 
         Public Sub New(ByVal objLogon As BasicFtpLogon, ByVal strHost As String, ByVal intPort As Integer)
             mobjLogon = objLogon

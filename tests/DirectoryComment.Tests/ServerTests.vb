@@ -76,6 +76,7 @@ Public Class ServerTests
         Assert.Equal("/b", strDeleted)
         Assert.Equal("1|0|/b", Ui.Query("SELECT * FROM M_Directory"))
     End Sub
+
     <Fact>
     Public Sub StoredPasswordsOfUpTo15CharactersComeBackUnchanged()
         For intLength As Integer = 0 To 15
