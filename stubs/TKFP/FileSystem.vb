@@ -37,6 +37,7 @@ Namespace TKFP.IO
 
         Private ReadOnly mobjClient As TKFP.Net.FtpClient
         Private ReadOnly mstrPath As String
+        Private mlstEntries As List(Of FileSystemInfo)
 
         ''' <param name="strPath">Absolute path on the server; "" is the root.</param>
         Public Sub New(ByVal objClient As TKFP.Net.FtpClient, ByVal strPath As String)
@@ -52,13 +53,16 @@ Namespace TKFP.IO
             Return mfnc_objEntries().OfType(Of FileInfo)().Where(Function(objFile) objFile.Name Like strPattern).ToArray()
         End Function
 
+        ''' <summary>The entries of one LIST, read once for GetDirectories and GetFiles alike.</summary>
         Private Function mfnc_objEntries() As List(Of FileSystemInfo)
+            If mlstEntries IsNot Nothing Then Return mlstEntries
             Dim lstEntries As New List(Of FileSystemInfo)
             For Each strLine As String In mobjClient.List(mstrPath)
                 Dim objEntry As FileSystemInfo = mobjClient.ListDataLoader.Parse(mobjClient, mstrPath, strLine)
                 If objEntry IsNot Nothing Then lstEntries.Add(objEntry)
             Next
-            Return lstEntries
+            mlstEntries = lstEntries
+            Return mlstEntries
         End Function
     End Class
 

@@ -29,12 +29,12 @@ Namespace ZenvaVex.Database
                         objTable.Rows.Add(objValues)
                     End While
                 End Using
-                msub_Release()
                 If objTable.Rows.Count = 0 Then Return Nothing
                 Return objTable
             Catch ex As Exception
-                msub_Release()
                 Return Nothing
+            Finally
+                msub_Release()
             End Try
         End Function
 
