@@ -77,6 +77,8 @@ Public Class frmConnectSelector
         'ディレクトリ取得
         Dim strSQL As String
         strSQL = ""
+        ' The event also comes when the selection is cleared; then there is no server to look up.
+        If lstServer.SelectedItem Is Nothing Then Exit Sub
         ' Joins directories to their server through SERVERCODE and picks the server by the text of
         ' the selected list entry.
         strSQL = strSQL & "SELECT   D.DIRECTORYCODE" & vbCrLf

@@ -112,15 +112,16 @@ Public Class frmCope
         strErrCode = False
         strSql = ""
         strCodes = Nothing
+        ' Without a numeric code there is nothing to add or rename.
+        If Not IsNumeric(txtCode.Text.Trim) Then Exit Sub
 
         '------------------------------------------------------------
         ' 重複チェック
         '------------------------------------------------------------
         For intCnt = 0 To lstCope.Items.Count - 1
             strCodes = lstCope.Items(intCnt).ToString.Trim.Split(mcst_strSplit)
-            ' The comparison is on text, so the box must hold the code in the form the list shows.
-            ' "5" matches the row for 5, but "05" does not and is sent as an INSERT.
-            If strCodes(0) = txtCode.Text.Trim Then
+            ' The codes are compared as numbers, so "05" matches the row for 5.
+            If CInt(strCodes(0)) = CInt(txtCode.Text.Trim) Then
                 ' No early exit is taken. Any matching row sends the entry to UPDATE instead of
                 ' INSERT.
                 strErrCode = True
@@ -130,8 +131,6 @@ Public Class frmCope
         ' データ登録
         '------------------------------------------------------------
         If strErrCode = True Then
-            ' CInt throws if the code box is empty or not numeric, and nothing in this handler
-            ' catches it.
             strSql = mfnc_sqlRepCope(CInt(txtCode.Text.Trim), txtName.Text)     '  更新ＳＱＬ取得
         Else
             strSql = mfnc_sqlInsCope(CInt(txtCode.Text.Trim), txtName.Text)     '  登録ＳＱＬ取得
@@ -266,6 +265,8 @@ Public Class frmCope
         ' 初期化
         '------------------------------------------------------------
         strMsg = ""
+        ' Without a numeric code there is nothing to delete.
+        If Not IsNumeric(txtCode.Value) Then Exit Sub
         strMsg &= txtCode.Value.ToString & " を削除します。" & vbCrLf
         strMsg &= "よろしいですか？"
         '------------------------------------------------------------

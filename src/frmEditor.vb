@@ -102,7 +102,7 @@ Public Class frmEditor
             f_strPath = mfnc_strParentPath(lblDirectory.Text)
             ' Each move opens a new connection, lists the folder and closes it again, so no client
             ' stays open between clicks.
-            ffnc_blnConnectServer(f_strUserName, f_strPassword, f_strIpAddress, f_strPath)
+            If Not ffnc_blnConnectServer(f_strUserName, f_strPassword, f_strIpAddress, f_strPath) Then MsgBox("サーバーへの接続に失敗しました。", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, mcst_strProgramName)
             fsub_DisconnectServer()
         Else
             objTag = ListView1.SelectedItems(0)
@@ -113,7 +113,7 @@ Public Class frmEditor
                 Else
                     f_strPath = f_strPath & "/" & objTag.Text
                 End If
-                ffnc_blnConnectServer(f_strUserName, f_strPassword, f_strIpAddress, f_strPath)
+                If Not ffnc_blnConnectServer(f_strUserName, f_strPassword, f_strIpAddress, f_strPath) Then MsgBox("サーバーへの接続に失敗しました。", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, mcst_strProgramName)
                 fsub_DisconnectServer()
             End If
         End If
@@ -281,6 +281,7 @@ Public Class frmEditor
             strMsg = ""
             strMsg = "サーバーへの接続に失敗しました。"
             MsgBox(strMsg, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, mcst_strProgramName)
+            fsub_DisconnectServer()
             Me.Close()
         End If
     End Sub
@@ -294,6 +295,8 @@ Public Class frmEditor
         strType = ""
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' マウスの右クリック
+            ' The ".." row holds only its name, with no remedy or comment to edit.
+            If ListView1.SelectedItems(0).Text = ".." Then Exit Sub
             f_strName = ListView1.SelectedItems(0).SubItems(0).Text
             ' The values travel to frmComment through the shared f_ fields and are read back from
             ' the same fields after ShowDialog.
@@ -353,7 +356,8 @@ Public Class frmEditor
                     End If
                 End If
                 If strSQL.Length = 0 Then
-                    blnRet = True
+                    ' Nothing to write; the transaction is ended all the same.
+                    blnRet = f_objSQLite.gfnc_blnEndTransaction(True)
                 Else
                     ' gfnc_blnEndTransaction receives the execute result, and its return becomes
                     ' the result of this function.
@@ -361,6 +365,7 @@ Public Class frmEditor
                 End If
             End If
         Catch ex As Exception
+            f_objSQLite.gfnc_blnEndTransaction(False)
             blnRet = False
         End Try
 

@@ -124,6 +124,8 @@ Public Class frmServer
         mfnc_blnGetServerInfo()
     End Sub
     Private Sub lstDirectory_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDirectory.SelectedIndexChanged
+        ' The event also comes when the selection is cleared; then there is no name to show.
+        If lstDirectory.SelectedItem Is Nothing Then Exit Sub
         txtDirectory.Text = lstDirectory.SelectedItem.ToString
     End Sub
 #End Region

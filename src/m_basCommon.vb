@@ -127,7 +127,7 @@ Module m_basCommon
     ' パスワード処理 -------------------------------------------------------------------------------
     ''' <summary>パスワードの暗号化<br></br>
     ''' ・SQLite ではパスワードの暗号化が使用できない為、暗号化後パスワードに含まれる記号を削除し、
-    ''' 使用時はデータの長さ/11(四捨五入)分の「=」記号を追加して、復号化する
+    ''' 使用時はデータの長さが4の倍数になる分の「=」記号を追加して、復号化する
     ''' </summary>
     ''' <param name="strValue">パスワード</param>
     ''' <param name="blnChange">True = strValue を復号化する<br></br>
@@ -135,8 +135,8 @@ Module m_basCommon
     ''' </param>
     Friend Function ffnc_strPassword(ByVal strValue As String, ByVal blnChange As Boolean) As String
         Dim strBase As String = ""
-        ' strWork gets Length / 11 "=" signs, rounded to nearest: 16 characters give 1, 17 give 2,
-        ' under 6 give none.
+        ' strWork gets the "=" signs that round the length up to a multiple of 4: 43 characters
+        ' give 1, 42 give 2, 44 give none.
         Dim strWork As String = ""
         Dim objCipher As New ZenvaVex.cngCipher.clsCipher
 
@@ -144,7 +144,7 @@ Module m_basCommon
         If blnChange Then
             ' 復号化
             ' ２重処理になる為、暗号化の時は記号を削除して保存する
-            For intLoop As Integer = 1 To strValue.Length / 11
+            For intLoop As Integer = 1 To (4 - strValue.Length Mod 4) Mod 4
                 strWork &= "="
             Next
             ffnc_strPassword = objCipher.mfnc_strDecrypt(strValue & strWork)

@@ -7,7 +7,6 @@ Namespace ZenvaVex.CustomControl.DataBase.SQLite
 
         Private ReadOnly mlstCodes As New List(Of String)
         Private mstrSQL As String = ""
-        Private mblnFilling As Boolean
 
         ''' <summary>Database file.</summary>
         Public Property FNM As String = ""
@@ -20,7 +19,6 @@ Namespace ZenvaVex.CustomControl.DataBase.SQLite
             Set(ByVal strSQL As String)
                 mstrSQL = strSQL
                 Dim objTable As DataTable = New ZenvaVex.Database.conSQLite(FNM, False).gfnc_getDataTable(strSQL)
-                mblnFilling = True
                 Items.Clear()
                 mlstCodes.Clear()
                 If objTable IsNot Nothing Then
@@ -29,7 +27,6 @@ Namespace ZenvaVex.CustomControl.DataBase.SQLite
                         Items.Add(objRow(1).ToString())
                     Next
                 End If
-                mblnFilling = False
             End Set
         End Property
 
@@ -40,11 +37,6 @@ Namespace ZenvaVex.CustomControl.DataBase.SQLite
                 Return mlstCodes(SelectedIndices(intIndex))
             End Get
         End Property
-
-        ''' <summary>A refill raises no selection change.</summary>
-        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
-            If Not mblnFilling Then MyBase.OnSelectedIndexChanged(e)
-        End Sub
     End Class
 
 End Namespace

@@ -80,6 +80,8 @@ Public Class EditorTests
         Ui.Run(Sub()
                    Mouse(objEditor, "docs", "OnDoubleClick", EventArgs.Empty)
                    strInside = objEditor.lblDirectory.Text & vbLf & Rows(objEditor)
+                   ' The ".." row has no remedy or comment to edit, so a right-click on it does nothing.
+                   Mouse(objEditor, "..", "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                    Mouse(objEditor, "..", "OnDoubleClick", EventArgs.Empty)
                    strBack = objEditor.lblDirectory.Text & vbLf & objEditor.ListView1.Items(0).Text
                End Sub)
@@ -113,7 +115,12 @@ Public Class EditorTests
                    strCancelled = Ui.Query("SELECT PathName, ObjectType, CopeCode, Comment FROM DirectoryComment ORDER BY PathName")
                    Register(objEditor, "readme.txt", "なし", "")
                    strDeleted = Rows(objEditor).Split(vbLf).Last()
+                   Register(objEditor, "archive", "なし", "")
                End Sub)
+        ' Nothing was written for archive, and another program can still write to the file.
+        Dim objOther As Process = Process.Start(New ProcessStartInfo("sqlite3", "DirectoryComment.db ""UPDATE M_Cope SET CopeName = CopeName""") With {.UseShellExecute = False})
+        objOther.WaitForExit()
+        Assert.Equal(0, objOther.ExitCode)
         Assert.Equal("docs|d|2|後で" & vbLf & "readme.txt|-|1|見た", strCancelled)
         Assert.EndsWith("|-rw-r--r--||", strDeleted)
         Assert.Equal("docs", Ui.Query("SELECT PathName FROM DirectoryComment"))

@@ -79,11 +79,13 @@ Public Class ServerTests
 
     <Fact>
     Public Sub StoredPasswordsOfUpTo15CharactersComeBackUnchanged()
+        ' Letters such as "ä" take two bytes each, so their cipher text is longer.
         For intLength As Integer = 0 To 15
-            Dim strPassword As String = "Pw0123456789abcdef".Substring(0, intLength)
-            Dim strStored As String = ffnc_strPassword(strPassword, False)
-            Assert.DoesNotContain("=", strStored)
-            Assert.Equal(strPassword, ffnc_strPassword(strStored, True))
+            For Each strPassword As String In {"Pw0123456789abcdef".Substring(0, intLength), New String("ä"c, intLength)}
+                Dim strStored As String = ffnc_strPassword(strPassword, False)
+                Assert.DoesNotContain("=", strStored)
+                Assert.Equal(strPassword, ffnc_strPassword(strStored, True))
+            Next
         Next
     End Sub
 End Class
