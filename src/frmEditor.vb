@@ -220,21 +220,21 @@ Public Class frmEditor
         For intCnt = 1 To 3
             strNum = Mid(strPermition, intCnt, 1)
             Select Case strNum
-                Case CInt(0)
+                Case 0
                     strRWX = "---"
-                Case CInt(1)
+                Case 1
                     strRWX = "--x"
-                Case CInt(2)
+                Case 2
                     strRWX = "-w-"
-                Case CInt(3)
+                Case 3
                     strRWX = "-wx"
-                Case CInt(4)
+                Case 4
                     strRWX = "r--"
-                Case CInt(5)
+                Case 5
                     strRWX = "r-x"
-                Case CInt(6)
+                Case 6
                     strRWX = "rw-"
-                Case CInt(7)
+                Case 7
                     strRWX = "rwx"
             End Select
             strRet = strRet & strRWX
