@@ -26,7 +26,7 @@ Partial Class frmComment
         Me.txtComment = New ZenvaVex.CustomControl.cctTextBox
         Me.cmdEntry = New System.Windows.Forms.Button
         Me.cmdCancel = New System.Windows.Forms.Button
-        Me.lblDurectoryName = New System.Windows.Forms.Label
+        Me.lblDirectoryName = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
@@ -98,15 +98,15 @@ Partial Class frmComment
         Me.cmdCancel.Text = "キャンセル"
         Me.cmdCancel.UseVisualStyleBackColor = True
         '
-        'lblDurectoryName
+        'lblDirectoryName
         '
-        Me.lblDurectoryName.AutoSize = True
-        Me.lblDurectoryName.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblDurectoryName.Location = New System.Drawing.Point(109, 9)
-        Me.lblDurectoryName.Name = "lblDurectoryName"
-        Me.lblDurectoryName.Size = New System.Drawing.Size(49, 13)
-        Me.lblDurectoryName.TabIndex = 7
-        Me.lblDurectoryName.Text = "Label2"
+        Me.lblDirectoryName.AutoSize = True
+        Me.lblDirectoryName.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblDirectoryName.Location = New System.Drawing.Point(109, 9)
+        Me.lblDirectoryName.Name = "lblDirectoryName"
+        Me.lblDirectoryName.Size = New System.Drawing.Size(49, 13)
+        Me.lblDirectoryName.TabIndex = 7
+        Me.lblDirectoryName.Text = "Label2"
         '
         'Label3
         '
@@ -123,7 +123,7 @@ Partial Class frmComment
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(630, 116)
-        Me.Controls.Add(Me.lblDurectoryName)
+        Me.Controls.Add(Me.lblDirectoryName)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.cmdCancel)
         Me.Controls.Add(Me.cmdEntry)
@@ -146,6 +146,6 @@ Partial Class frmComment
     Friend WithEvents txtComment As ZenvaVex.CustomControl.cctTextBox
     Friend WithEvents cmdEntry As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
-    Friend WithEvents lblDurectoryName As System.Windows.Forms.Label
+    Friend WithEvents lblDirectoryName As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
 End Class

@@ -17,9 +17,9 @@ Public Class frmComment
         If f_strPath = "/" Then
             ' Joining the root "/" with another slash would give "//name", so the name is appended
             ' directly; e.g. "/" and "a" shows "/a", "/x" and "a" shows "/x/a".
-            lblDurectoryName.Text = "/" & f_strName
+            lblDirectoryName.Text = "/" & f_strName
         Else
-            lblDurectoryName.Text = f_strPath & "/" & f_strName
+            lblDirectoryName.Text = f_strPath & "/" & f_strName
         End If
 
         ' 対処方法データが取得されていない場合データ取得

@@ -7,7 +7,7 @@ Public Class frmConnectSelector
     '===================================================================
     '   定数定義
     '-------------------------------------------------------------------
-    Private Const mcst_strPropgramName As String = "接続先選択"
+    Private Const mcst_strProgramName As String = "接続先選択"
 
     '+--------------------------------------------------------------------------------+
     '| イベント名  :  Activated                                                       |
@@ -32,7 +32,7 @@ Public Class frmConnectSelector
     '+--------------------------------------------------------------------------------+
     Private Sub frmConnectSelector_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Text = mcst_strPropgramName
+        Me.Text = mcst_strProgramName
         ' One shared connection is created only when no earlier form has made it. Reopening this
         ' window reuses it.
         If m_basCommon.f_objSQLite Is Nothing Then
@@ -145,7 +145,7 @@ Public Class frmConnectSelector
                     strMSG = strMSG & "正しいディレクトリを登録して下さい"
 
                     'メッセージ出力
-                    MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strPropgramName)
+                    MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strProgramName)
 
                 End If
 
@@ -157,7 +157,7 @@ Public Class frmConnectSelector
                 strMSG = strMSG & "正しいサーバーを登録して下さい"
 
                 'メッセージ出力
-                MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strPropgramName)
+                MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strProgramName)
 
             End If
 
@@ -167,7 +167,7 @@ Public Class frmConnectSelector
             strMSG = strMSG & "正しいサーバーを登録して下さい"
 
             'メッセージ出力
-            MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strPropgramName)
+            MsgBox(strMSG, MsgBoxStyle.Critical, mcst_strProgramName)
 
         End If
 

@@ -101,7 +101,7 @@ Public Class frmCope
         '------------------------------------------------------------
         ' 変数定義
         '------------------------------------------------------------
-        Dim strErrCode As Boolean               '　エラーチェック
+        Dim blnExist As Boolean                 '  重複チェック
         Dim intCnt As Integer                   '  ループカウンター
         Dim strSql As String                    '  SQL文字列
         Dim strCodes() As String                '  対処コード
@@ -109,7 +109,7 @@ Public Class frmCope
         '------------------------------------------------------------
         ' 初期化
         '------------------------------------------------------------
-        strErrCode = False
+        blnExist = False
         strSql = ""
         strCodes = Nothing
         ' Without a numeric code there is nothing to add or rename.
@@ -124,13 +124,13 @@ Public Class frmCope
             If CInt(strCodes(0)) = CInt(txtCode.Text.Trim) Then
                 ' No early exit is taken. Any matching row sends the entry to UPDATE instead of
                 ' INSERT.
-                strErrCode = True
+                blnExist = True
             End If
         Next
         '------------------------------------------------------------
         ' データ登録
         '------------------------------------------------------------
-        If strErrCode = True Then
+        If blnExist = True Then
             strSql = mfnc_sqlRepCope(CInt(txtCode.Text.Trim), txtName.Text)     '  更新ＳＱＬ取得
         Else
             strSql = mfnc_sqlInsCope(CInt(txtCode.Text.Trim), txtName.Text)     '  登録ＳＱＬ取得

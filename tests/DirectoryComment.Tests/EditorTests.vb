@@ -94,7 +94,7 @@ Public Class EditorTests
         Dim objEditor As frmEditor = OpenEditor()
         Dim strDialog, strRow As String
         Ui.Run(Sub()
-                   Comment(objEditor, "readme.txt", Sub(objForm) strDialog = objForm.lblDurectoryName.Text & "|" & String.Join(",", objForm.ddlCope.Items.Cast(Of Object)) & "|" & objForm.ddlCope.Text)
+                   Comment(objEditor, "readme.txt", Sub(objForm) strDialog = objForm.lblDirectoryName.Text & "|" & String.Join(",", objForm.ddlCope.Items.Cast(Of Object)) & "|" & objForm.ddlCope.Text)
                    Register(objEditor, "readme.txt", "確認", "見た")
                    Mouse(objEditor, "docs", "OnDoubleClick", EventArgs.Empty)
                    Mouse(objEditor, "..", "OnDoubleClick", EventArgs.Empty)
