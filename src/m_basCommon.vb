@@ -12,13 +12,13 @@ Module m_basCommon
     Friend Const fcst_strProgramName As String = "DirectoryComment"      ' プログラム名称
 
     ' 変数
-    ' STEP1用
-    Friend f_strCopeCode As String      ' コードコード
-    Friend f_strCope As String          ' 案件名
+    ' コメント用
+    Friend f_strCopeCode As String      ' 対処コード
+    Friend f_strCope As String          ' 対処名
     Friend f_strComment As String       ' コメント
     Friend f_objDataTable_Cope As DataTable
     ' サーバー用
-    Friend f_intServerCode As Integer   ' コードコード
+    Friend f_intServerCode As Integer   ' サーバーコード
     Friend f_strServerName As String    ' サーバー名称
     Friend f_strIpAddress As String     ' IPアドレス
     Friend f_strUserName As String      ' ユーザー名
@@ -39,13 +39,13 @@ Module m_basCommon
 
         ' Any exception, including one from the dialog, returns False.
         Try
-            ' コードコードが設定されていない場合は先に登録してもらう
+            ' サーバーコードが設定されていない場合は先に登録してもらう
             If f_intServerCode = 0 Then
                 strMessage = "サーバーの登録をして下さい"
                 MsgBox(strMessage, MsgBoxStyle.Information + MsgBoxStyle.YesNo, fcst_strProgramName)
                 frmServer.ShowDialog()
 
-                ' 再度、コードコードが設定されていない場合はエラー
+                ' 再度、サーバーコードが設定されていない場合はエラー
                 If f_intServerCode = 0 Then
                     strMessage = "サーバーの情報が正しく登録されていません" & vbCrLf & "プログラムを終了します。"
                     MsgBox(strMessage, MsgBoxStyle.Critical, fcst_strProgramName)
@@ -160,7 +160,7 @@ Module m_basCommon
     ''' 対処ではなく、AccessのNVL関数の様にNULL時の初期値を取得する関数
     ''' </summary>
     ''' <param name="objValue">NULLかも知れない項目</param>
-    ''' <remarks>Object 型の項目を初期値の初期値 (0) の型に変換すると以下の初期値が生成されます
+    ''' <remarks>Object 型の項目を初期値 (0) の型に変換すると以下の初期値が生成されます
     ''' <code>
     ''' 型           値
     ''' Boolean      False
